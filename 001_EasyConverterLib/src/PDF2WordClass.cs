@@ -29,5 +29,7 @@ namespace EasyConverterLib
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(6)]
         [return: MarshalAs(UnmanagedType.Struct)]
         public virtual extern object ConvertToWord3([MarshalAs(UnmanagedType.Struct), In] object InStream, [MarshalAs(UnmanagedType.Struct), Optional, In] object Password, [MarshalAs(UnmanagedType.Struct), Optional, In] object From, [MarshalAs(UnmanagedType.Struct), Optional, In] object To);
+        public virtual extern event _IPDF2WordEvents_OnPageStartEventHandler OnPageStart;
+        public virtual extern event _IPDF2WordEvents_OnConversionFinishedEventHandler OnConversionFinished;
     }
 }
