@@ -28,7 +28,35 @@ Partial Class Main
         Me.chRange = New System.Windows.Forms.ColumnHeader
         Me.chStatus = New System.Windows.Forms.ColumnHeader
         Me.il = New System.Windows.Forms.ImageList(Me.components)
+        Me.ts = New System.Windows.Forms.ToolStrip
+        Me.bAdd = New System.Windows.Forms.ToolStripButton
+        Me.bConvert = New System.Windows.Forms.ToolStripButton
+        Me.bRegister = New System.Windows.Forms.ToolStripButton
+        Me.bUpdate = New System.Windows.Forms.ToolStripButton
+        Me.bAbout = New System.Windows.Forms.ToolStripButton
+        Me.ts.SuspendLayout()
         Me.SuspendLayout()
+        '
+        'ts
+        '
+        Me.ts.ImageScalingSize = New System.Drawing.Size(24, 24)
+        Me.ts.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.bAdd, Me.bConvert, Me.bRegister, Me.bUpdate, Me.bAbout})
+        Me.ts.Name = "ts"
+        Me.ts.TabIndex = 1
+        Me.bAdd.Image = My.Resources.add32
+        Me.bAdd.Name = "bAdd"
+        Me.bAdd.Text = "Add PDF Files"
+        Me.bConvert.Image = My.Resources.convert100
+        Me.bConvert.Name = "bConvert"
+        Me.bConvert.Text = "Convert to Word"
+        Me.bRegister.Image = My.Resources.license24
+        Me.bRegister.Name = "bRegister"
+        Me.bRegister.Text = "Register"
+        Me.bUpdate.Name = "bUpdate"
+        Me.bUpdate.Text = "Check for Updates"
+        Me.bAbout.Image = My.Resources.help24
+        Me.bAbout.Name = "bAbout"
+        Me.bAbout.Text = "About"
         '
         'tlv
         '
@@ -65,10 +93,13 @@ Partial Class Main
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(660, 380)
         Me.Controls.Add(Me.tlv)
+        Me.Controls.Add(Me.ts)
         Me.Font = New System.Drawing.Font("Tahoma", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Name = "Main"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "SytaVex PDF to Word"
+        Me.ts.ResumeLayout(False)
+        Me.ts.PerformLayout()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -80,4 +111,10 @@ Partial Class Main
     Friend WithEvents chRange As System.Windows.Forms.ColumnHeader
     Friend WithEvents chStatus As System.Windows.Forms.ColumnHeader
     Friend WithEvents il As System.Windows.Forms.ImageList
+    Friend WithEvents ts As System.Windows.Forms.ToolStrip
+    Friend WithEvents bAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bConvert As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bRegister As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bUpdate As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bAbout As System.Windows.Forms.ToolStripButton
 End Class
