@@ -84,7 +84,8 @@ Public Class Main
     End Sub
 
     Private Sub bRegister_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bRegister.Click
-        Register(InputBox("Please input your license key:", "Register"))
+        Dim key As String = InputBox("Please input your license key:", "Register")
+        If key <> "" Then Register(key)
     End Sub
 
     Friend Sub Register(ByVal key As String)
