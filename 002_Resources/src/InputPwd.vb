@@ -23,6 +23,9 @@ Public Class InputPwd
         Dim result As Integer = _
         GetPages(lv.ToolTipText, Me.tb.Text)
 
+        ' Where errors are skipped, a failure other than the password is shown as it is.
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Exit Sub
+
         ' GetPages returns -1 when the password fails; any other value is the page count.
         If Not result = -1 Then
             lv.SubItems(2).Text = result.ToString

@@ -21,8 +21,15 @@ Public Class Main
             lv.ToolTipText = fn
             lv.SubItems.Add(Format(New IO.FileInfo(fn).Length / 1024, "0.0") & " KB")
 
-            ' GetPages gives -1 for a file that can't be opened without a password.
-            Dim pages As Integer = GetPages(fn)
+            ' GetPages gives -1 for a file that can't be opened without a password; other failures are shown and the file is left out.
+            Dim pages As Integer
+            Try
+                pages = GetPages(fn)
+            Catch ex As Exception
+                lv.Remove()
+                MsgBox(fn & ControlChars.NewLine & ex.Message, MsgBoxStyle.Exclamation)
+                Continue For
+            End Try
             If pages = -1 Then
                 lv.SubItems.Add("?").ForeColor = Color.Red
                 lv.SubItems.Add("All")

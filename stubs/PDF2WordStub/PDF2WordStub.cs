@@ -25,7 +25,7 @@ namespace PDF2WordStub
 
         public int NumberOfPages(string FileName, object Password)
         {
-            using (PdfDocument document = PdfDocument.Open(FileName, Options(Password)))
+            using (PdfDocument document = Open(() => PdfDocument.Open(FileName, Options(Password))))
             {
                 return document.NumberOfPages;
             }
@@ -61,6 +61,22 @@ namespace PDF2WordStub
             return new COMException(error.ToString(), (int) error);
         }
 
+        private static PdfDocument Open(Func<PdfDocument> open)
+        {
+            try
+            {
+                return open();
+            }
+            catch (PdfDocumentEncryptedException)
+            {
+                throw Fail(hrError.ERROR_PASSWORD_PROTECTED);
+            }
+            catch (Exception)
+            {
+                throw Fail(hrError.ERROR_OPEN_INPUTFILE);
+            }
+        }
+
         /// <summary>
         /// Writes the text of pages From to To, one paragraph a page, raising OnPageStart before
         /// each page and OnConversionFinished at the end, to every advised sink.
@@ -70,20 +86,7 @@ namespace PDF2WordStub
             int result = 0;
             try
             {
-                PdfDocument document;
-                try
-                {
-                    document = open();
-                }
-                catch (PdfDocumentEncryptedException)
-                {
-                    throw Fail(hrError.ERROR_PASSWORD_PROTECTED);
-                }
-                catch (Exception)
-                {
-                    throw Fail(hrError.ERROR_OPEN_INPUTFILE);
-                }
-                using (document)
+                using (PdfDocument document = Open(open))
                 using (MemoryStream output = new MemoryStream())
                 {
                     int count = document.NumberOfPages;

@@ -182,7 +182,7 @@ Module SelfService
         Dim pages As Integer = 0
         Try
             pages = p2w.NumberOfPages(fn, pwd)
-        Catch ex As Exception
+        Catch ex As Runtime.InteropServices.COMException When ex.ErrorCode = EasyConverterLib.hrError.ERROR_PASSWORD_PROTECTED
             pages = -1
         End Try
 
