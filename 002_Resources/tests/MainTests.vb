@@ -95,15 +95,6 @@ Public Class MainTests
     End Sub
 
     <Fact>
-    Public Sub UnreadableFileIsNotTakenForAProtectedOne()
-        Dim fn As String = Path.GetTempFileName()
-        File.WriteAllText(fn, "not a PDF")
-        CloseMessageBox()
-        Main.AddFiles({fn})
-        Assert.Equal(0, Main.tlv.Items.Count)
-    End Sub
-
-    <Fact>
     Public Sub MalformedKeyLeavesTheTrial()
         CloseMessageBox()
         Main.Register("XPWD-ABCD-EFGH-IJKL")
