@@ -35,8 +35,7 @@ namespace EasyConverterLib
             {
                 return this.m_OnPageStartDelegate(nPageNumber, nPageCount, bstrFileName);
             }
-            cnvResponse invalidValue = 0;
-            return invalidValue;
+            return cnvResponse.CNV_CONTINUE;
         }
 
         public void OnConversionFinished(int nResult)
