@@ -90,13 +90,9 @@ namespace EasyConverterLib
         /// </summary>
         private void Init()
         {
-            IConnectionPoint ppCP = null;
-            Guid riid = new Guid(new byte[] { 
-                    0x6d, 0xa5, 0x6c, 2, 0x8b, 0xf3, 0x7a, 0x4c, 0xa7, 0xea, 0xb8, 0xe5, 0x1c, 3, 0xa6, 0x52, 
-                     });
+            Guid riid = typeof(_IPDF2WordEvents).GUID;
             // The container fails here if it does not source this interface.
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref riid, out ppCP);
-            this.m_ConnectionPoint = (IConnectionPoint) ppCP;
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref riid, out this.m_ConnectionPoint);
             this.m_aEventSinkHelpers = new ArrayList();
         }
 
