@@ -42,11 +42,9 @@ namespace EasyConverterLib
                     this.Init();
                 }
                 _IPDF2WordEvents_SinkHelper helper = new _IPDF2WordEvents_SinkHelper();
-                int pdwCookie = 0;
                 // Advise comes before the sink is stored. If Advise throws, no sink with a useless
                 // cookie ends up in the list.
-                this.m_ConnectionPoint.Advise(helper, out pdwCookie);
-                helper.m_dwCookie = pdwCookie;
+                this.m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 helper.m_OnConversionFinishedDelegate = value;
                 this.m_aEventSinkHelpers.Add(helper);
             }
@@ -66,9 +64,7 @@ namespace EasyConverterLib
                     this.Init();
                 }
                 _IPDF2WordEvents_SinkHelper helper = new _IPDF2WordEvents_SinkHelper();
-                int pdwCookie = 0;
-                this.m_ConnectionPoint.Advise(helper, out pdwCookie);
-                helper.m_dwCookie = pdwCookie;
+                this.m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 helper.m_OnPageStartDelegate = value;
                 this.m_aEventSinkHelpers.Add(helper);
             }
