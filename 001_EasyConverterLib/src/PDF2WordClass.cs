@@ -4,7 +4,6 @@ namespace EasyConverterLib
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
     using System.Runtime.InteropServices.ComTypes;
-    using EasyConverterLib;
     
     /// <summary>
     /// The ComSourceInterfaces string is a null-separated list ending in a double null. It names

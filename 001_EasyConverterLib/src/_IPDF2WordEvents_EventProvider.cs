@@ -6,7 +6,6 @@ namespace EasyConverterLib
     using System.Runtime.InteropServices;
     using System.Runtime.InteropServices.ComTypes;
     using System.Threading;
-    using EasyConverterLib;
     
     internal sealed partial class _IPDF2WordEvents_EventProvider : _IPDF2WordEvents_Event, IDisposable
     {

@@ -2,7 +2,6 @@ namespace EasyConverterLib
 {
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
-    using EasyConverterLib;
     
     /// <summary>
     /// Receives events on behalf of one managed handler. Each add call builds its own instance, so
