@@ -367,7 +367,7 @@ failed:
 
     End Function
 
-    Public Sub DisplayLicense(ByVal inter As Form)
+    Public Sub DisplayLicense(ByVal form As Form)
 
         If startPath Like "*Debug" = False Then On Error Resume Next
 
@@ -388,7 +388,7 @@ failed:
                 license = "6 Pages Trial Version"
         End Select
 
-        If inter.Name = "Main" Then
+        If form.Name = "Main" Then
             Main.Text = "SytaVex PDF to Word - " & license
         Else
             About.lLicenseType.Text = license
